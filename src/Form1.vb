@@ -37,7 +37,7 @@ Public Class Form1
         lstSRT.Items.Clear()
         lstSRT.Focus()
         For X = 0 To strFile.Count - 1
-            lstSRT.Items.Add(Replace(strFile(X), Chr(9), "") & "")
+            lstSRT.Items.Add(Replace(strFile(X), vbTab, "") & "")
         Next
         btnSave.Enabled = True
         btnOpenSrt.Enabled = True
