@@ -155,11 +155,7 @@ Public Class Form1
     End Function
 
     Public Function DCriptAsc(fTexto As String) As String
-        Dim XTexto As String
-        XTexto = fTexto
-        XTexto = ASCString(XTexto)
-        XTexto = DCript(XTexto)
-        DCriptAsc = XTexto
+        DCriptAsc = DCript(ASCString(fTexto))
     End Function
 
 End Class
